@@ -11,12 +11,43 @@ Public Class GPSinterface
     Public Event eNewNMEA As eNewNMEAEventHandler
 
     Private _frmUI As frmUI = Nothing
+    Private _oPort As IO.Ports.SerialPort = Nothing
+
+    Private Delegate Sub dReadNMEA(ByVal oPort As IO.Ports.SerialPort)
 
     Public Sub kmtStart()
+
+        _oPort = New IO.Ports.SerialPort(My.MySettings.Default.PortName, My.MySettings.Default.BaudRate)
+        _oPort.NewLine = vbCrLf
+        _oPort.ReadTimeout = 500
+        _oPort.Open()
+
+        ' Reads in the background until kmtEnd closes the port.
+        Dim dRead As New dReadNMEA(AddressOf ReadNMEA)
+        dRead.BeginInvoke(_oPort, AddressOf ReadNMEADone, Nothing)
+
+    End Sub
+
+    Private Sub ReadNMEA(ByVal oPort As IO.Ports.SerialPort)
+
+        Do While oPort.IsOpen
+            Try
+                RaiseEvent eNewNMEA(oPort.ReadLine())
+            Catch ex As TimeoutException
+            End Try
+        Loop
+
+    End Sub
+
+    Private Sub ReadNMEADone(ByVal ar As IAsyncResult)
+
+        CType(CType(ar, AsyncResult).AsyncDelegate, dReadNMEA).EndInvoke(ar)
 
     End Sub
 
     Public Sub kmtEnd()
+
+        If _oPort IsNot Nothing Then _oPort.Close()
 
     End Sub
 

@@ -43,5 +43,23 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("COM1")>  _
+        Public ReadOnly Property PortName() As String
+            Get
+                Return CType(Me("PortName"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("4800")>  _
+        Public ReadOnly Property BaudRate() As Integer
+            Get
+                Return CType(Me("BaudRate"),Integer)
+            End Get
+        End Property
     End Class
 End Namespace
