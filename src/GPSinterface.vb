@@ -53,9 +53,9 @@ Public Class GPSinterface
 
     Public Sub kmtShowMe()
 
-        ' One window per GPSinterface; it is created on the first call and reused after the link
-        ' hides it.
-        If _frmUI Is Nothing Then _frmUI = New frmUI()
+        ' One window per GPSinterface; it is created on the first call, reused after the link
+        ' hides it, and created again after it is closed.
+        If _frmUI Is Nothing OrElse _frmUI.IsDisposed Then _frmUI = New frmUI()
 
         If _frmUI.Visible = False Then _frmUI.Show()
 

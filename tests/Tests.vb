@@ -22,6 +22,10 @@ Public Class Tests
         oGPS.kmtShowMe()
         Assert.True(oForm.Visible)
         Assert.Same(oForm, Application.OpenForms(0))
+
+        oForm.Close()
+        oGPS.kmtShowMe()
+        Assert.True(Application.OpenForms(0).Visible)
     End Sub
 
     <Fact>
