@@ -34,6 +34,7 @@ Public Class GPSinterface
             Try
                 RaiseEvent eNewNMEA(oPort.ReadLine())
             Catch ex As TimeoutException
+            Catch ex As Exception When Not oPort.IsOpen
             End Try
         Loop
 

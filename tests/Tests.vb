@@ -47,6 +47,12 @@ Public Class Tests
         oReceiver.StandardInput.Flush()
         Assert.False(sGot.TryTake(sLine, 1500))
 
+        oGPS.kmtStart()
+        oReceiver.StandardInput.Write(String.Concat(Enumerable.Repeat("$GPGGA,4*00" & vbCrLf, 5000)))
+        Assert.True(sGot.TryTake(sLine, 5000))
+        oGPS.kmtEnd()
+        Threading.Thread.Sleep(1000)
+
         oReceiver.Kill()
         IO.File.Delete("COM1")
         Assert.Throws(Of IO.IOException)(Sub() oGPS.kmtStart())
